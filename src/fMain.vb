@@ -99,7 +99,7 @@ Public Class fMain
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
             If File.Exists(mCommon.gApplicationFolder + "\zipBox.log") = True Then
-                System.Diagnostics.Process.Start("notepad", mCommon.gApplicationFolder + "\zipBox.log")
+                System.Diagnostics.Process.Start("notepad", IO.Path.Combine(mCommon.gApplicationFolder, "zipBox.log"))
             End If
         Catch ex As Exception
             MsgBox(New StackFrame(0).GetMethod.Name + " " + Err.Description, MsgBoxStyle.Critical)
