@@ -5,7 +5,7 @@ Module mCommon
     Private ReadOnly passwordRandom As New Random()
 
     Public Sub sysInit()
-        gApplicationFolder = Application.StartupPath
+        gApplicationFolder = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(IO.Path.DirectorySeparatorChar)
     End Sub
 
     Public Function getFileNameInFolder(ByVal path As String) As String
