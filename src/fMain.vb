@@ -3,7 +3,7 @@ Public Class fMain
     Private Sub fMain_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
         Try
             Dim sa() As String
-            Dim drag_filefolder As String, zipfile As String, password As String
+            Dim drag_filefolder As String, password As String
 
             Dim targetArray() As String = DirectCast(e.Data.GetData(DataFormats.FileDrop), String())
             ' Only one dropped file or folder is accepted; multiple items are rejected before
