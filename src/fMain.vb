@@ -23,7 +23,7 @@ Public Class fMain
             sa(1) = drag_filefolder
 
             password = mCommon.makePassword()
-            mZip.makeZip(sa, password, 0)
+            mZip.makeZip(sa, password, Ionic.Zlib.CompressionLevel.None)
             ' The logged name uses the current prefix text, which the user may have edited since
             ' load.
             mCommon.writeOperationLog("Filename:" + tbZipfileOption.Text + mCommon.getFileNameInFolder(sa(1)) + vbTab + "password:" + password)

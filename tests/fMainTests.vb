@@ -121,7 +121,7 @@ Public Class fMainTests
     Public Sub ArchiveRefusesAWrongPassword()
         Dim file As String = newFile("a.txt", "a")
         Dim zipPath As String = IO.Path.Combine(desktop, "a.zip")
-        mZip.makeZip({zipPath, file}, "Ab1!", 0)
+        mZip.makeZip({zipPath, file}, "Ab1!", Ionic.Zlib.CompressionLevel.None)
         Assert.Throws(Of BadPasswordException)(Function() readEntry(zipPath, "Ab1?", "a.txt"))
         Assert.Throws(Of BadPasswordException)(Function() readEntry(zipPath, Nothing, "a.txt"))
     End Sub
